@@ -54,9 +54,9 @@ Module Module1
         Dim CheckFileExists As Boolean = False
         Dim StreakerIsAccepted As Boolean = True
         Dim licreg As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE")
-        If licreg.GetSubKeyNames.Contains("GEMapsInfo") Then
+        If licreg.GetSubKeyNames.Contains("GEMapsInfo", StringComparer.OrdinalIgnoreCase) Then
             licreg = Registry.CurrentUser.OpenSubKey("Software\GEMapsInfo", True)
-            If licreg.GetSubKeyNames.Contains("Licence") Then
+            If licreg.GetSubKeyNames.Contains("Licence", StringComparer.OrdinalIgnoreCase) Then
                 licreg = Registry.CurrentUser.OpenSubKey("Software\GEMapsInfo\Licence", True)
                 Try
                     Dim RawLicenceStr As String = DeCoding(licreg.GetValue("Licence"), ModuleG.RKey)

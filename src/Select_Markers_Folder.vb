@@ -23,7 +23,7 @@ Public Class Select_Markers_Folder
             .Description = "Select the destination directory"
             .ShowNewFolderButton = True
             If .ShowDialog = DialogResult.OK Then
-                Me.TxtBox_Folder_Name.Text = .SelectedPath & "\"
+                Me.TxtBox_Folder_Name.Text = .SelectedPath & IO.Path.DirectorySeparatorChar
                 btn_OK.Enabled = True
             End If
         End With
@@ -45,7 +45,7 @@ Public Class Select_Markers_Folder
             kkkk.SetValue("RegMarkersFolderPath", markersfolderpath)
             kkkk.Close()
             markersfolderpath = markersfolderpath.Substring(0, markersfolderpath.Length - 1)
-            markersfolderpath = markersfolderpath.Substring(0, markersfolderpath.LastIndexOf("\") + 1)
+            markersfolderpath = markersfolderpath.Substring(0, markersfolderpath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
             Me.Close()
         Else
             MsgBox("Please make sure that the Markers folder path is correct.")

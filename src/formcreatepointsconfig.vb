@@ -54,7 +54,7 @@ Public Class formcreatepointsconfig
         ComboBox_PointsNames.Text = ComboBox_PointsNames.Items(0)
         ' The default icon path must start with markersfolderpath, because the create handlers cut
         ' that prefix off with Substring.
-        Me.IconBox1.ImageLocation = markersfolderpath & ("\Markers\default.png")
+        Me.IconBox1.ImageLocation = markersfolderpath & ("\Markers\default.png").Replace("\", IO.Path.DirectorySeparatorChar)
     End Sub
 
     Private Sub Combobox_tablesnames_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combobox_tablesnames.SelectedIndexChanged
@@ -101,7 +101,7 @@ Public Class formcreatepointsconfig
             System.Threading.Thread.Sleep(1000)
             Close()
         ElseIf Btn_CreateKMLs.Text = "Create 1 Level Thematic Map" Then
-            Dim markersinfolder As New System.IO.DirectoryInfo(IconBox1.ImageLocation.ToString.Substring(0, IconBox1.ImageLocation.ToString.LastIndexOf("\")))
+            Dim markersinfolder As New System.IO.DirectoryInfo(IconBox1.ImageLocation.ToString.Substring(0, IconBox1.ImageLocation.ToString.LastIndexOf(IO.Path.DirectorySeparatorChar)))
             Dim foldericons As System.IO.FileInfo() = markersinfolder.GetFiles("*.png")
             Dim iconspath As String = markersinfolder.ToString.Replace("\", "/")
             Dim ServerURLiconspath As String = ""
@@ -147,7 +147,7 @@ Public Class formcreatepointsconfig
                 resultdatatable.TableName = sourcedatatable.Columns(ComboBox_Thematic_1Level.SelectedIndex).ColumnName & " " & mainlevel
                 ' Icons are reused in a cycle. With 3 png files, group 4 gets file 0 again. A
                 ' folder with no png files makes the Mod divide by zero.
-                Dim createdkmlfolder As KMLFolder = BuildKMLFolder(resultdatatable, iconspath.Substring(markersfolderpath.Length) & "/" & foldericons(imageindex Mod foldericons.Length).ToString)
+                Dim createdkmlfolder As KMLFolder = BuildKMLFolder(resultdatatable, iconspath.Substring(markersfolderpath.Length) & "/" & foldericons(imageindex Mod foldericons.Length).Name)
                 createdkmlfolder.NumberOfChildren = 0
                 KMLsFoldersList.Add(createdkmlfolder)
                 mainkmlfolder.NumberOfChildren = mainkmlfolder.NumberOfChildren + 1
@@ -165,7 +165,7 @@ Public Class formcreatepointsconfig
             System.Threading.Thread.Sleep(1000)
             Close()
         ElseIf Btn_CreateKMLs.Text = "Create 2 Levels Thematic Map" Then
-            Dim markersinfolder As New System.IO.DirectoryInfo(IconBox1.ImageLocation.ToString.Substring(0, IconBox1.ImageLocation.ToString.LastIndexOf("\")))
+            Dim markersinfolder As New System.IO.DirectoryInfo(IconBox1.ImageLocation.ToString.Substring(0, IconBox1.ImageLocation.ToString.LastIndexOf(IO.Path.DirectorySeparatorChar)))
             Dim foldericons As System.IO.FileInfo() = markersinfolder.GetFiles("*.png")
             Dim iconspath As String = markersinfolder.ToString.Replace("\", "/")
             Dim ServerURLiconspath As String = ""
@@ -211,7 +211,7 @@ Public Class formcreatepointsconfig
                         End If
                     End While
                     resultdatatable.TableName = ComboBox_Thematic_2Levels.Text & " " & level2
-                    Dim createdkmlfolder As KMLFolder = BuildKMLFolder(resultdatatable, iconspath.Substring(markersfolderpath.Length) & "/" & foldericons(imageindex Mod foldericons.Length).ToString)
+                    Dim createdkmlfolder As KMLFolder = BuildKMLFolder(resultdatatable, iconspath.Substring(markersfolderpath.Length) & "/" & foldericons(imageindex Mod foldericons.Length).Name)
                     createdkmlfolder.NumberOfChildren = 0
                     KMLsFoldersList.Add(createdkmlfolder)
                     levelkmlfolder.NumberOfChildren = levelkmlfolder.NumberOfChildren + 1

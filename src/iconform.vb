@@ -76,7 +76,7 @@ Public Class iconform
 
         rootNode = Module1.markersfolderpath + "Markers"
         '=========================================================================
-        TreeView1.Nodes.Add(rootNode.Substring(rootNode.LastIndexOf("\") + 1) & "(" & GetAllIconsFiles(rootNode).Count.ToString & ")")
+        TreeView1.Nodes.Add(rootNode.Substring(rootNode.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "(" & GetAllIconsFiles(rootNode).Count.ToString & ")")
         PopulateTreeView(rootNode, TreeView1.Nodes(0))
         '=========================================================================
         Me.TreeView1.SelectedNode = Me.TreeView1.Nodes(0)
@@ -98,7 +98,7 @@ Public Class iconform
                     ' Cleared before each count so a folder's figure covers only itself and its
                     ' subfolders.
                     IconsFileList.Clear()
-                    childNode = New TreeNode(folder.Substring(folder.LastIndexOf("\") + 1) & "(" & GetAllIconsFiles(folder).Count.ToString & ")")
+                    childNode = New TreeNode(folder.Substring(folder.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "(" & GetAllIconsFiles(folder).Count.ToString & ")")
                     parentNode.Nodes.Add(childNode)
                     PopulateTreeView(folder, childNode)
                 Next folder

@@ -9,17 +9,17 @@ Public Class mainform
         GEMapsInfo.markersfolderpath = ""
         Dim ReadKey As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE")
 
-        If ReadKey.GetSubKeyNames.Contains("GEMapsInfo") Then
+        If ReadKey.GetSubKeyNames.Contains("GEMapsInfo", StringComparer.OrdinalIgnoreCase) Then
             ReadKey = Registry.CurrentUser.OpenSubKey("Software\GEMapsInfo", True)
-            If ReadKey.GetSubKeyNames.Contains("RegMarkersFolderPath") Then
+            If ReadKey.GetSubKeyNames.Contains("RegMarkersFolderPath", StringComparer.OrdinalIgnoreCase) Then
                 ReadKey = Registry.CurrentUser.OpenSubKey("Software\GEMapsInfo\RegMarkersFolderPath", True)
                 GEMapsInfo.markersfolderpath = CType(ReadKey.GetValue("RegMarkersFolderPath"), String)
                 If GEMapsInfo.markersfolderpath <> "" Then
                     ' The stored value has a trailing character that is dropped before cutting
-                    ' back to the last backslash, which stays in the path. For example,
+                    ' back to the last path separator, which stays in the path. For example,
                     ' "C:\Maps\Markers\" becomes "C:\Maps\Markers" and then "C:\Maps\".
                     GEMapsInfo.markersfolderpath = GEMapsInfo.markersfolderpath.Substring(0, GEMapsInfo.markersfolderpath.Length - 1)
-                    GEMapsInfo.markersfolderpath = GEMapsInfo.markersfolderpath.Substring(0, GEMapsInfo.markersfolderpath.LastIndexOf("\") + 1)
+                    GEMapsInfo.markersfolderpath = GEMapsInfo.markersfolderpath.Substring(0, GEMapsInfo.markersfolderpath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                 End If
             End If
         End If
@@ -71,7 +71,7 @@ Public Class mainform
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Try
                 FilePath = OpenFileDialog1.FileName
-                FileNameStr = FilePath.Substring(FilePath.LastIndexOf("\") + 1)
+                FileNameStr = FilePath.Substring(FilePath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                 ' Four characters are cut for ".csv", which the dialog filter requires. The result
                 ' is the table name, so importing a second file with the same name throws in
                 ' Tables.Add and is reported.

@@ -96,7 +96,7 @@ Public Class mapform
                 myTreeViewImageList.Images.Add(Image.FromFile(MarkersFolderPath & mykmlfolder.MarkerRelativePath))
             Else
                 'Has children add accordingly
-                myTreeViewImageList.Images.Add(Image.FromFile(MarkersFolderPath & "Markers\folder.png"))
+                myTreeViewImageList.Images.Add(Image.FromFile(MarkersFolderPath & ("Markers\folder.png").Replace("\", IO.Path.DirectorySeparatorChar)))
             End If
         Next mykmlfolder
         myTreeView.ImageList = myTreeViewImageList
