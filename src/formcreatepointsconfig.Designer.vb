@@ -272,6 +272,8 @@ Partial Class formcreatepointsconfig
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.Combobox_tablesnames)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MdiParent = mainform
+        Me.ShowInTaskbar = False
         Me.Name = "formcreatepointsconfig"
         Me.Text = "formcreatepointsconfig"
         CType(Me.IconBox1, System.ComponentModel.ISupportInitialize).EndInit()

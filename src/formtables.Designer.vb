@@ -46,6 +46,8 @@ Partial Class formtables
         Me.ClientSize = New System.Drawing.Size(436, 301)
         Me.Controls.Add(Me.DataGridView1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MdiParent = mainform
+        Me.ShowInTaskbar = False
         Me.Name = "formtables"
         Me.Text = "Form1"
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()

@@ -115,6 +115,8 @@ Partial Class iconform
         Me.ClientSize = New System.Drawing.Size(866, 510)
         Me.Controls.Add(Me.SplitContainer1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MdiParent = mainform
+        Me.ShowInTaskbar = False
         Me.Name = "iconform"
         Me.Text = "iconform"
         Me.SplitContainer1.Panel1.ResumeLayout(False)

@@ -124,7 +124,9 @@ Public Class iconform
     Private Sub MyPic_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim myPicBox As PictureBox = sender
         If Me.Button_Select.Enabled = False And Not Object.Equals(myPicBox.Image, EmptyBP.Image) Then 'If You are already hovering and selecting and empty tile: do nothing
-            MouseOverIcon.BorderStyle = BorderStyle.None
+            ' A border change recreates the tile's window; Mono then raises Leave and Enter again
+            ' while the mouse stays on it, which must not flip the border back.
+            If MouseOverIcon IsNot myPicBox Then MouseOverIcon.BorderStyle = BorderStyle.None
             ' Remembers the hovered tile so its border can be cleared when another tile is
             ' entered.
             MouseOverIcon = myPicBox
@@ -134,7 +136,7 @@ Public Class iconform
 
     Private Sub MyPic_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim myPicBox As PictureBox = sender
-        If Me.Button_Select.Enabled = False And Not Object.Equals(myPicBox.Image, EmptyBP.Image) Then
+        If Me.Button_Select.Enabled = False And Not Object.Equals(myPicBox.Image, EmptyBP.Image) And Not myPicBox.ClientRectangle.Contains(myPicBox.PointToClient(Cursor.Position)) Then
             myPicBox.BorderStyle = BorderStyle.None
         End If
     End Sub
