@@ -1,22 +1,16 @@
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 Public Class StartTests
+    Inherits UiTest
 
     <Fact>
     Public Sub MainFormStartsInTrialWithLayerAndTableMenusDisabled()
-        Dim main As mainform = Global.GEMapsInfo.My.MyProject.Forms.mainform
-        main.Show()
-        Try
-            Assert.StartsWith("GEMapsInfo v1.0 - Trial (3 Lines imported)", main.Text)
-            Assert.False(Pro)
-            Assert.False(main.CreatePointsToolStripMenuItem.Enabled)
-            Assert.False(main.CreateThematicMap1LevelToolStripMenuItem.Enabled)
-            Assert.False(main.CreateThematicMap2LevelToolStripMenuItem.Enabled)
-            Assert.False(main.ShowTablesToolStripMenuItem.Enabled)
-            Assert.False(main.CloseTablesToolStripMenuItem.Enabled)
-        Finally
-            main.Close()
-        End Try
+        Dim main As mainform = StartMainForm()
+        Assert.StartsWith("GEMapsInfo v1.0 - Trial (3 Lines imported)", main.Text)
+        Assert.False(Pro)
+        Assert.False(main.CreatePointsToolStripMenuItem.Enabled)
+        Assert.False(main.CreateThematicMap1LevelToolStripMenuItem.Enabled)
+        Assert.False(main.CreateThematicMap2LevelToolStripMenuItem.Enabled)
+        Assert.False(main.ShowTablesToolStripMenuItem.Enabled)
+        Assert.False(main.CloseTablesToolStripMenuItem.Enabled)
     End Sub
 
 End Class
