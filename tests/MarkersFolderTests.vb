@@ -81,6 +81,15 @@ Public Class MarkersFolderTests
         Dim pins As String = IO.Path.Combine(MarkersFolder, "Pins")
         Assert.Equal({"blue_pin.png", "green_pin.png", "red_pin.png"}.Select(Function(n) IO.Path.Combine(pins, n)), tiles.Select(Function(t) t.ImageLocation))
 
+        ' The pointer resting on a tile keeps its hover border, though Mono raises Leave and Enter
+        ' again each time a border change recreates the tile's window.
+        Cursor.Position = tiles(1).PointToScreen(New Point(45, 45))
+        Pump(500)
+        Dim hovered As IntPtr = tiles(1).Handle
+        Pump(500)
+        Assert.Equal(BorderStyle.FixedSingle, tiles(1).BorderStyle)
+        Assert.Equal(hovered, tiles(1).Handle)
+
         ClickOn(tiles(1))
         manager.Button_Select.PerformClick()
         Assert.Equal(IO.Path.Combine(pins, "green_pin.png"), createForm.IconBox1.ImageLocation)

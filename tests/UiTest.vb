@@ -40,6 +40,15 @@ Public MustInherit Class UiTest
         Return script
     End Function
 
+    ''' <summary>Lets the message loop run for a while, as an idle user would.</summary>
+    Protected Shared Sub Pump(ByVal milliseconds As Integer)
+        Dim until As DateTime = DateTime.Now.AddMilliseconds(milliseconds)
+        While DateTime.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
     Protected Shared Function OpenForm(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().Single()
     End Function
