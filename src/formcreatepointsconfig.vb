@@ -1,10 +1,10 @@
 Public Class formcreatepointsconfig
     Private Sub formcreatepointsconfig_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Or evaluates both sides. The form closes itself during Load when the markers folder is
-        ' missing.
+        ' Or evaluates both sides. The form closes itself as soon as Load is over when the markers
+        ' folder is missing (Mono cannot close an MDI child during its Load).
         If markersfolderpath = "" Or System.IO.Directory.Exists(markersfolderpath & "\Markers") = False Then
             MsgBox("The Markers folder has not been found. Please go to Support -> configuration to set it up.")
-            Close()
+            BeginInvoke(New MethodInvoker(AddressOf Close))
             Exit Sub
         End If
 

@@ -137,6 +137,7 @@ Partial Class mapform
         Me.Hidden_RichTextBox1.Size = New System.Drawing.Size(96, 32)
         Me.Hidden_RichTextBox1.TabIndex = 2
         Me.Hidden_RichTextBox1.Text = ""
+        Me.Hidden_RichTextBox1.WordWrap = False
         '
         'MenuStrip1
         '
