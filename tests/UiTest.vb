@@ -50,7 +50,7 @@ Public MustInherit Class UiTest
     End Sub
 
     Protected Shared Function OpenForm(Of T As Form)() As T
-        Return Application.OpenForms.OfType(Of T)().Single()
+        Return Application.OpenForms.OfType(Of T)().Single(Function(f) Not f.IsDisposed)
     End Function
 
     ''' <summary>Raises Click on a control that has no PerformClick, as a mouse click does.</summary>
@@ -60,7 +60,12 @@ Public MustInherit Class UiTest
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each openForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            openForm.Dispose()
+            If Not openForm.IsDisposed Then openForm.Dispose()
+        Next
+        ' Forms shown with ShowDialog are only hidden when closed: their default instances go too.
+        Dim defaultForms As Object = Global.GEMapsInfo.My.MyProject.Forms
+        For Each formProperty As Reflection.PropertyInfo In defaultForms.GetType().GetProperties().Where(Function(p) GetType(Form).IsAssignableFrom(p.PropertyType))
+            formProperty.SetValue(defaultForms, Nothing)
         Next
         Application.DoEvents()
         IO.Directory.Delete(WorkFolder, True)
@@ -94,6 +99,22 @@ Public Class DialogStep
     ''' <summary>Acts on one of the program's own modal forms.</summary>
     Public Shared Function OnForm(Of T As Form)(ByVal act As Action(Of T)) As DialogStep
         Return New DialogStep(Function(f) TypeOf f Is T, Sub(f) act(DirectCast(f, T)))
+    End Function
+
+    ''' <summary>Picks this colour in the colour dialog and confirms it.</summary>
+    Public Shared Function PickColor(ByVal picked As Color) As DialogStep
+        Return New DialogStep(Function(f) TypeOf Owner(f) Is ColorDialog,
+                              Sub(f)
+                                  Dim panel As Reflection.FieldInfo = GetType(ColorDialog).GetField("selectedColorPanel", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                  DirectCast(panel.GetValue(Owner(f)), Panel).BackColor = picked
+                                  FindButton(f, "OK").PerformClick()
+                              End Sub)
+    End Function
+
+    ''' <summary>The common dialog that one of Mono's dialog windows belongs to.</summary>
+    Private Shared Function Owner(ByVal f As Form) As Object
+        Dim field As Reflection.FieldInfo = f.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return If(field Is Nothing, Nothing, field.GetValue(f))
     End Function
 
     Friend Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
