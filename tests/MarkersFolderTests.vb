@@ -4,13 +4,7 @@ Public Class MarkersFolderTests
     Inherits UiTest
 
     Private Const StoreKey As String = "Software\GEMapsInfo\RegMarkersFolderPath"
-    Private ReadOnly SavedFolder As Object
-
-    Public Sub New()
-        Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(StoreKey)
-            SavedFolder = If(key Is Nothing, Nothing, key.GetValue("RegMarkersFolderPath"))
-        End Using
-    End Sub
+    Private ReadOnly SavedFolder As Object = StoredFolder()
 
     Private Shared Function StoredFolder() As Object
         Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(StoreKey)

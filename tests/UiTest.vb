@@ -92,7 +92,7 @@ Public Class DialogStep
         Return New DialogStep(Function(f) FileNameBox(f) IsNot Nothing,
                               Sub(f)
                                   FileNameBox(f).Text = path
-                                  If FindButton(f, "Open") IsNot Nothing Then FindButton(f, "Open").PerformClick() Else FindButton(f, "Save").PerformClick()
+                                  Call If(FindButton(f, "Open"), FindButton(f, "Save")).PerformClick()
                               End Sub)
     End Function
 
@@ -117,7 +117,7 @@ Public Class DialogStep
         Return If(field Is Nothing, Nothing, field.GetValue(f))
     End Function
 
-    Friend Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+    Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
