@@ -77,8 +77,8 @@ Public Class formcreatepointsconfig
         ComboBox_Thematic_1Level.Text = ComboBox_Thematic_1Level.Items(0)
         ComboBox_Thematic_2Levels.Text = ComboBox_Thematic_2Levels.Items(0)
         ComboBox_PointsNames.Text = ComboBox_PointsNames.Items(0)
-        ' The name column list stays hidden until CheckBox1 is checked.
-        ComboBox_PointsNames.Hide()
+        ' The name column list is shown only while CheckBox1 is checked.
+        ComboBox_PointsNames.Visible = CheckBox1.Checked
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
@@ -265,9 +265,9 @@ Public Class formcreatepointsconfig
         ProgressBar1.Value = 0
 
         For Each row As DataRow In dtable.Rows
-            ' The picked colour is written as 8 hex digits of its ARGB value. Color.White gives
-            ' "ffffffff".
-            returnstring = returnstring + PlacemarkMaker(dtable, counter, pathderver, NumericUpDown1.Value, Color_Label.BackColor.ToArgb.ToString("x8"))
+            ' The picked colour is written as 8 hex digits in KML's alpha, blue, green, red order.
+            ' Pure red gives "ff0000ff", and Color.White gives "ffffffff".
+            returnstring = returnstring + PlacemarkMaker(dtable, counter, pathderver, NumericUpDown1.Value, Color.FromArgb(Color_Label.BackColor.A, Color_Label.BackColor.B, Color_Label.BackColor.G, Color_Label.BackColor.R).ToArgb.ToString("x8"))
             counter = counter + 1
             ProgressBar1.Value = ProgressBar1.Value + 1
         Next
@@ -288,8 +288,8 @@ Public Class formcreatepointsconfig
         Dim tablerow As String = ""
         ' And does not short-circuit, so the name column's value is read even when CheckBox1 is
         ' unchecked. When the box is unchecked or the value is empty, the point keeps its "Point
-        ' Index: n" name.
-        If argdatatable.Rows(rindex)(ComboBox_PointsNames.SelectedIndex) <> "" And CheckBox1.Checked = True Then tooltip = argdatatable.Columns(ComboBox_PointsNames.SelectedIndex).ColumnName + ": " + argdatatable.Rows(rindex)(ComboBox_PointsNames.SelectedIndex)
+        ' Index: n" name. The name is escaped, because it is written as XML text.
+        If argdatatable.Rows(rindex)(ComboBox_PointsNames.SelectedIndex) <> "" And CheckBox1.Checked = True Then tooltip = System.Security.SecurityElement.Escape(argdatatable.Columns(ComboBox_PointsNames.SelectedIndex).ColumnName + ": " + argdatatable.Rows(rindex)(ComboBox_PointsNames.SelectedIndex))
         For b = 0 To argdatatable.Columns.Count - 1
             titlerow = titlerow + "<td>" & argdatatable.Columns(b).ColumnName & "</td>"
         Next
@@ -312,7 +312,7 @@ Public Class formcreatepointsconfig
             vbNewLine &
             "<IconStyle>" & vbNewLine &
             "<color>" & BlendingColor & "</color>" & vbNewLine &
-            "<scale>" & scale & "</scale>" & vbNewLine &
+            "<scale>" & scale.ToString(Globalization.CultureInfo.InvariantCulture) & "</scale>" & vbNewLine &
             "<Icon><href>" & iconpath & "</href>" & vbNewLine & "</Icon>" & vbNewLine &
             "</IconStyle>" & vbNewLine &
         "</Style>" & vbNewLine &

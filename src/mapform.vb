@@ -273,8 +273,8 @@ Public Class mapform
 
                 For i = 0 To sresult.GetUpperBound(0)
                     ' Each line becomes 'line' + so that the pieces form one string expression
-                    ' passed to ge.parseKml.
-                    strResult = strResult & "'" & sresult(i) & "' + " & vbNewLine
+                    ' passed to ge.parseKml. Backslashes and quotes are escaped for the script.
+                    strResult = strResult & "'" & sresult(i).Replace("\", "\\").Replace("'", "\'") & "' + " & vbNewLine
                     ProgressBar1.Value = i
                 Next
                 ' Cuts the text at the last "+", which drops the trailing concatenation operator
@@ -343,10 +343,10 @@ Public Class mapform
         intListIndex = 0
         intListIndex = NodeIndexInKMLsFolderList(tn)
         If tn.GetNodeCount(True) = 0 Then ' can't use checked
-            KMLContent = "<name>" & tn.Text & "</name>" & KMLsFoldersList.Item(intListIndex).Content
+            KMLContent = "<name>" & System.Security.SecurityElement.Escape(tn.Text) & "</name>" & KMLsFoldersList.Item(intListIndex).Content
         Else
             For Each N As TreeNode In tn.Nodes
-                KMLContent += "<Folder><name>" & N.Text & "</name>" & KMLBuilder(N) & "</Folder>" & vbNewLine
+                KMLContent += "<Folder><name>" & System.Security.SecurityElement.Escape(N.Text) & "</name>" & KMLBuilder(N) & "</Folder>" & vbNewLine
             Next
         End If
         Return KMLContent

@@ -10,7 +10,7 @@ Public Class LayerTests
         Dim main As mainform = StartMainForm()
         markersfolderpath = RepoRoot
         Import(main, WriteCsv("sites.csv", "Name,Latitude,Longitude,Country,Region",
-                              "Alpha,10.5,20.25,Spain,West", "Beta,11,21,france,East", ",12,22,France ,West"))
+                              "Alpha & Co,10.5,20.25,Spain,West", "Beta's,11,21,france,East", ",12,22,France ,West"))
         Return main
     End Function
 
@@ -76,10 +76,11 @@ Public Class LayerTests
         Assert.Equal(0, layer.NumberOfChildren)
         Assert.Equal("Markers/Pins/red_pin.png", layer.MarkerRelativePath)
         Assert.Equal(3, Count(layer.Content, "<Placemark>"))
-        Assert.Contains("<name>Name: Alpha</name>", layer.Content)
+        Assert.Contains("<name>Name: Alpha &amp; Co</name>", layer.Content)
+        System.Xml.Linq.XElement.Parse("<Folder>" & layer.Content & "</Folder>")
         Assert.Contains("<name>Point Index: 2</name>", layer.Content)
         Assert.Contains("<coordinates>20.25,10.5,0</coordinates>", layer.Content)
-        Assert.Equal(3, Count(layer.Content, "<color>ff0080ff</color>" & vbNewLine & "<scale>2.5</scale>"))
+        Assert.Equal(3, Count(layer.Content, "<color>ffff8000</color>" & vbNewLine & "<scale>2.5</scale>"))
         Assert.Contains("<href>http://www.markers-host.example/NonSignedMarkers/Markers/Pins/red_pin.png</href>", layer.Content)
         Assert.Contains("<longitude>20.25</longitude>" & vbNewLine & "<latitude>10.5</latitude>" & vbNewLine & "<altitude>900</altitude>", layer.Camera)
         Assert.True(createForm.IsDisposed)
@@ -186,9 +187,10 @@ Public Class LayerTests
         Dim htmlLines As String() = embedded.Split({vbNewLine}, StringSplitOptions.None)
         Assert.Equal(kmlLines.Length, htmlLines.Length)
         For i As Integer = 0 To kmlLines.Length - 1
-            Assert.Equal("'" & kmlLines(i) & "'" & If(i < kmlLines.Length - 1, " + ", " "), htmlLines(i))
+            Assert.Equal("'" & kmlLines(i).Replace("\", "\\").Replace("'", "\'") & "'" & If(i < kmlLines.Length - 1, " + ", " "), htmlLines(i))
         Next
         Assert.Contains("'<longitude>20.25</longitude>' + ", html)
+        Assert.Contains("<td>Beta\'s</td>", html)
         Assert.Contains("ge.getView().setAbstractView(myKML.getAbstractView());", html)
     End Sub
 
