@@ -81,24 +81,27 @@ Public Class mainform
 
                 Dim sr As New System.IO.StreamReader(FilePath)
                 Dim Headers As String = sr.ReadLine
+                sr.Close()
                 For i = 0 To Headers.Split(",").Length - 1
                     tblCSV.Columns.Add()
                 Next i
 
 
                 ' The file is reopened so the header line comes back as row 0, which names the
-                ' columns below before it is removed.
+                ' columns below before it is removed. Using closes it, also when a line throws.
                 sr = New System.IO.StreamReader(FilePath)
 
                 i = 0
                 ' In trial mode i runs from 0 to 3, so four lines are read: the header plus 3 data
                 ' rows once row 0 is removed. This matches the 3 shown in the title bar.
-                While sr.Peek <> -1 And (i <= 3 Or GEMapsInfo.Pro = True)
-                    ' A line with more fields than the header has columns throws, and the Catch
-                    ' below reports it.
-                    tblCSV.Rows.Add(sr.ReadLine.Split(","))
-                    i = i + 1
-                End While
+                Using sr
+                    While sr.Peek <> -1 And (i <= 3 Or GEMapsInfo.Pro = True)
+                        ' A line with more fields than the header has columns throws, and the Catch
+                        ' below reports it.
+                        tblCSV.Rows.Add(sr.ReadLine.Split(","))
+                        i = i + 1
+                    End While
+                End Using
 
                 cpt = 0
                 ' Each repeated header gets a suffix from one shared counter. For example,
@@ -134,6 +137,8 @@ Public Class mainform
                 formtable1.Text = ImportedFilesDatabase.Tables(ImportedFilesDatabase.Tables.Count - 1).TableName
                 formtable1.Show()
             Catch ex As Exception
+                ' A file that fails part way leaves no half-filled table behind.
+                If tblCSV IsNot Nothing Then ImportedFilesDatabase.Tables.Remove(tblCSV)
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Exception Message")
             End Try
 
