@@ -40,7 +40,8 @@ Public Class Select_Markers_Folder
         markersfolderpath = Me.TxtBox_Folder_Name.Text
         If markersfolderpath <> "" And My.Computer.FileSystem.FileExists(markersfolderpath & "default.png") Then
             kkkk = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
-            kkkk.CreateSubKey("GEMapsInfo\RegMarkersFolderPath")
+            kkkk.CreateSubKey("GEMapsInfo\RegMarkersFolderPath").Close()
+            kkkk.Close()
             kkkk = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\GEMapsInfo\RegMarkersFolderPath", True)
             kkkk.SetValue("RegMarkersFolderPath", markersfolderpath)
             kkkk.Close()

@@ -26,7 +26,7 @@ Public Class formtables
             .AllowUserToResizeRows = False
             .RowHeadersVisible = False
             .ColumnHeadersVisible = True
-            .ColumnHeadersHeightSizeMode = AutoSizeMode
+            .ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.AutoSize
             .ColumnHeadersDefaultCellStyle.WrapMode = DataGridViewTriState.False
             .AllowUserToOrderColumns = False
             .AllowDrop = False

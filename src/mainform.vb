@@ -10,8 +10,10 @@ Public Class mainform
         Dim ReadKey As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE")
 
         If ReadKey.GetSubKeyNames.Contains("GEMapsInfo", StringComparer.OrdinalIgnoreCase) Then
+            ReadKey.Close()
             ReadKey = Registry.CurrentUser.OpenSubKey("Software\GEMapsInfo", True)
             If ReadKey.GetSubKeyNames.Contains("RegMarkersFolderPath", StringComparer.OrdinalIgnoreCase) Then
+                ReadKey.Close()
                 ReadKey = Registry.CurrentUser.OpenSubKey("Software\GEMapsInfo\RegMarkersFolderPath", True)
                 GEMapsInfo.markersfolderpath = CType(ReadKey.GetValue("RegMarkersFolderPath"), String)
                 If GEMapsInfo.markersfolderpath <> "" Then
