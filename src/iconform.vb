@@ -191,6 +191,15 @@ Public Class iconform
         '-displaying 300 pics in the panel
         Dim PicIndex As String = 0
 
+        ' The old tiles and labels are disposed, with the icons and fonts they loaded, before they
+        ' are cleared.
+        For Each oldpicbox As PictureBox In mypicslist
+            If oldpicbox.Image IsNot Nothing AndAlso oldpicbox.Image IsNot oldpicbox.InitialImage Then oldpicbox.Image.Dispose()
+        Next
+        For Each oldcontrol As Control In Me.SplitContainer2.Panel1.Controls.Cast(Of Control)().ToList()
+            If TypeOf oldcontrol Is Label Then oldcontrol.Font.Dispose()
+            oldcontrol.Dispose()
+        Next
         Me.SplitContainer2.Panel1.Controls.Clear()
         mypicslist.Clear()
 

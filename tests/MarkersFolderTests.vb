@@ -70,7 +70,10 @@ Public Class MarkersFolderTests
         Assert.Equal("Markers(7)", root.Text)
         Assert.Equal({"Pins(3)", "Squares(2)"}, root.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).OrderBy(Function(t) t))
 
+        Dim rootTiles As List(Of Control) = manager.SplitContainer2.Panel1.Controls.Cast(Of Control)().ToList()
         manager.TreeView1.SelectedNode = root.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Pins(3)")
+        Assert.Equal(14, rootTiles.Count)
+        Assert.All(rootTiles, Sub(c) Assert.True(c.IsDisposed))
         Dim tiles As List(Of PictureBox) = manager.SplitContainer2.Panel1.Controls.OfType(Of PictureBox)().ToList()
         Dim pins As String = IO.Path.Combine(MarkersFolder, "Pins")
         Assert.Equal({"blue_pin.png", "green_pin.png", "red_pin.png"}.Select(Function(n) IO.Path.Combine(pins, n)), tiles.Select(Function(t) t.ImageLocation))
