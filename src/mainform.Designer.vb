@@ -27,7 +27,7 @@ Partial Class mainform
         Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ImportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.QuitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MapsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CreateLayersToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CreatePointsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CreateThematicMap1LevelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CreateThematicMap2LevelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -35,8 +35,8 @@ Partial Class mainform
         Me.ShowTablesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CloseTablesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ViewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MapToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ViewInGoolgeEarthToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SupportAndLicenceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ConfigurationToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LicenceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuStrip1.SuspendLayout()
         Me.SuspendLayout()
@@ -44,7 +44,7 @@ Partial Class mainform
         'MenuStrip1
         '
         Me.MenuStrip1.Font = New System.Drawing.Font("Calibri", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.MapsToolStripMenuItem, Me.TablesToolStripMenuItem, Me.ViewToolStripMenuItem, Me.MapToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.CreateLayersToolStripMenuItem, Me.TablesToolStripMenuItem, Me.ViewToolStripMenuItem, Me.SupportAndLicenceToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(695, 24)
@@ -70,12 +70,12 @@ Partial Class mainform
         Me.QuitToolStripMenuItem.Size = New System.Drawing.Size(130, 22)
         Me.QuitToolStripMenuItem.Text = "Quit"
         '
-        'MapsToolStripMenuItem
+        'CreateLayersToolStripMenuItem
         '
-        Me.MapsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CreatePointsToolStripMenuItem, Me.CreateThematicMap1LevelToolStripMenuItem, Me.CreateThematicMap2LevelToolStripMenuItem})
-        Me.MapsToolStripMenuItem.Name = "MapsToolStripMenuItem"
-        Me.MapsToolStripMenuItem.Size = New System.Drawing.Size(92, 20)
-        Me.MapsToolStripMenuItem.Text = "Create Layers"
+        Me.CreateLayersToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CreatePointsToolStripMenuItem, Me.CreateThematicMap1LevelToolStripMenuItem, Me.CreateThematicMap2LevelToolStripMenuItem})
+        Me.CreateLayersToolStripMenuItem.Name = "CreateLayersToolStripMenuItem"
+        Me.CreateLayersToolStripMenuItem.Size = New System.Drawing.Size(92, 20)
+        Me.CreateLayersToolStripMenuItem.Text = "Create Layers"
         '
         'CreatePointsToolStripMenuItem
         '
@@ -120,18 +120,18 @@ Partial Class mainform
         Me.ViewToolStripMenuItem.Size = New System.Drawing.Size(91, 20)
         Me.ViewToolStripMenuItem.Text = "View Map 3D"
         '
-        'MapToolStripMenuItem
+        'SupportAndLicenceToolStripMenuItem
         '
-        Me.MapToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ViewInGoolgeEarthToolStripMenuItem, Me.LicenceToolStripMenuItem})
-        Me.MapToolStripMenuItem.Name = "MapToolStripMenuItem"
-        Me.MapToolStripMenuItem.Size = New System.Drawing.Size(129, 20)
-        Me.MapToolStripMenuItem.Text = "Support and Licence"
+        Me.SupportAndLicenceToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ConfigurationToolStripMenuItem, Me.LicenceToolStripMenuItem})
+        Me.SupportAndLicenceToolStripMenuItem.Name = "SupportAndLicenceToolStripMenuItem"
+        Me.SupportAndLicenceToolStripMenuItem.Size = New System.Drawing.Size(129, 20)
+        Me.SupportAndLicenceToolStripMenuItem.Text = "Support and Licence"
         '
-        'ViewInGoolgeEarthToolStripMenuItem
+        'ConfigurationToolStripMenuItem
         '
-        Me.ViewInGoolgeEarthToolStripMenuItem.Name = "ViewInGoolgeEarthToolStripMenuItem"
-        Me.ViewInGoolgeEarthToolStripMenuItem.Size = New System.Drawing.Size(169, 22)
-        Me.ViewInGoolgeEarthToolStripMenuItem.Text = "Configuration ..."
+        Me.ConfigurationToolStripMenuItem.Name = "ConfigurationToolStripMenuItem"
+        Me.ConfigurationToolStripMenuItem.Size = New System.Drawing.Size(169, 22)
+        Me.ConfigurationToolStripMenuItem.Text = "Configuration ..."
         '
         'LicenceToolStripMenuItem
         '
@@ -160,7 +160,7 @@ Partial Class mainform
     Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ImportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents QuitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MapsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CreateLayersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CreatePointsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CreateThematicMap1LevelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TablesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -168,8 +168,8 @@ Partial Class mainform
     Friend WithEvents CloseTablesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CreateThematicMap2LevelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MapToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ViewInGoolgeEarthToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SupportAndLicenceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConfigurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LicenceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
 End Class

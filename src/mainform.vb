@@ -224,7 +224,7 @@ Public Class mainform
     End Sub
 
 
-    Private Sub ViewInGoolgeEarthToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ViewInGoolgeEarthToolStripMenuItem.Click
+    Private Sub ConfigurationToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ConfigurationToolStripMenuItem.Click
         Select_Markers_Folder.ShowDialog()
     End Sub
 

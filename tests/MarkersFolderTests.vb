@@ -23,7 +23,7 @@ Public Class MarkersFolderTests
             DialogStep.OnForm(Of Select_Markers_Folder)(Sub(f) f.btn_OK.PerformClick())}
         steps.AddRange(afterOK)
         Dim script As New DialogScript(steps.ToArray())
-        main.ViewInGoolgeEarthToolStripMenuItem.PerformClick()
+        main.ConfigurationToolStripMenuItem.PerformClick()
         Return script
     End Function
 
