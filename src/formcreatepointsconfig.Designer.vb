@@ -26,8 +26,8 @@ Partial Class formcreatepointsconfig
         Me.Combobox_tablesnames = New System.Windows.Forms.ComboBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.Combobox_y = New System.Windows.Forms.ComboBox()
-        Me.Combobox_x = New System.Windows.Forms.ComboBox()
+        Me.Combobox_Longitude = New System.Windows.Forms.ComboBox()
+        Me.Combobox_Latitude = New System.Windows.Forms.ComboBox()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Btn_CreateKMLs = New System.Windows.Forms.Button()
         Me.ProgressBar1 = New System.Windows.Forms.ProgressBar()
@@ -76,23 +76,23 @@ Partial Class formcreatepointsconfig
         Me.Label3.TabIndex = 5
         Me.Label3.Text = "Latitude:"
         '
-        'Combobox_y
+        'Combobox_Longitude
         '
-        Me.Combobox_y.BackColor = System.Drawing.Color.White
-        Me.Combobox_y.FormattingEnabled = True
-        Me.Combobox_y.Location = New System.Drawing.Point(161, 110)
-        Me.Combobox_y.Name = "Combobox_y"
-        Me.Combobox_y.Size = New System.Drawing.Size(287, 21)
-        Me.Combobox_y.TabIndex = 8
+        Me.Combobox_Longitude.BackColor = System.Drawing.Color.White
+        Me.Combobox_Longitude.FormattingEnabled = True
+        Me.Combobox_Longitude.Location = New System.Drawing.Point(161, 110)
+        Me.Combobox_Longitude.Name = "Combobox_Longitude"
+        Me.Combobox_Longitude.Size = New System.Drawing.Size(287, 21)
+        Me.Combobox_Longitude.TabIndex = 8
         '
-        'Combobox_x
+        'Combobox_Latitude
         '
-        Me.Combobox_x.BackColor = System.Drawing.Color.White
-        Me.Combobox_x.FormattingEnabled = True
-        Me.Combobox_x.Location = New System.Drawing.Point(161, 84)
-        Me.Combobox_x.Name = "Combobox_x"
-        Me.Combobox_x.Size = New System.Drawing.Size(287, 21)
-        Me.Combobox_x.TabIndex = 7
+        Me.Combobox_Latitude.BackColor = System.Drawing.Color.White
+        Me.Combobox_Latitude.FormattingEnabled = True
+        Me.Combobox_Latitude.Location = New System.Drawing.Point(161, 84)
+        Me.Combobox_Latitude.Name = "Combobox_Latitude"
+        Me.Combobox_Latitude.Size = New System.Drawing.Size(287, 21)
+        Me.Combobox_Latitude.TabIndex = 7
         '
         'Label4
         '
@@ -264,10 +264,10 @@ Partial Class formcreatepointsconfig
         Me.Controls.Add(Me.Label_Thematic1)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.ProgressBar1)
-        Me.Controls.Add(Me.Combobox_y)
+        Me.Controls.Add(Me.Combobox_Longitude)
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.Btn_CreateKMLs)
-        Me.Controls.Add(Me.Combobox_x)
+        Me.Controls.Add(Me.Combobox_Latitude)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.Combobox_tablesnames)
@@ -288,8 +288,8 @@ Partial Class formcreatepointsconfig
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents Combobox_y As System.Windows.Forms.ComboBox
-    Friend WithEvents Combobox_x As System.Windows.Forms.ComboBox
+    Friend WithEvents Combobox_Longitude As System.Windows.Forms.ComboBox
+    Friend WithEvents Combobox_Latitude As System.Windows.Forms.ComboBox
     Friend WithEvents Btn_CreateKMLs As System.Windows.Forms.Button
     Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
     Friend WithEvents IconBox1 As System.Windows.Forms.PictureBox

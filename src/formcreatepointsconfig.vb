@@ -19,14 +19,14 @@ Public Class formcreatepointsconfig
         Me.Location = New Point(mainform.Width / RandomNumber(5, 15), mainform.Height / RandomNumber(5, 15))
         FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
         Combobox_tablesnames.DropDownStyle = ComboBoxStyle.DropDownList
-        Combobox_x.DropDownStyle = ComboBoxStyle.DropDownList
-        Combobox_y.DropDownStyle = ComboBoxStyle.DropDownList
+        Combobox_Latitude.DropDownStyle = ComboBoxStyle.DropDownList
+        Combobox_Longitude.DropDownStyle = ComboBoxStyle.DropDownList
         ComboBox_Thematic_1Level.DropDownStyle = ComboBoxStyle.DropDownList
         ComboBox_Thematic_2Levels.DropDownStyle = ComboBoxStyle.DropDownList
         ComboBox_PointsNames.DropDownStyle = ComboBoxStyle.DropDownList
         Combobox_tablesnames.BackColor = Color.White
-        Combobox_x.BackColor = Color.White
-        Combobox_y.BackColor = Color.White
+        Combobox_Latitude.BackColor = Color.White
+        Combobox_Longitude.BackColor = Color.White
         ComboBox_Thematic_1Level.BackColor = Color.White
         ComboBox_Thematic_2Levels.BackColor = Color.White
 
@@ -47,8 +47,8 @@ Public Class formcreatepointsconfig
         ' column lists, so the lines below find items to pick. Items(0) needs at least one
         ' imported table.
         Combobox_tablesnames.Text = Combobox_tablesnames.Items(0)
-        Combobox_x.Text = Combobox_x.Items(0)
-        Combobox_y.Text = Combobox_y.Items(0)
+        Combobox_Latitude.Text = Combobox_Latitude.Items(0)
+        Combobox_Longitude.Text = Combobox_Longitude.Items(0)
         ComboBox_Thematic_1Level.Text = ComboBox_Thematic_1Level.Items(0)
         ComboBox_Thematic_2Levels.Text = ComboBox_Thematic_2Levels.Items(0)
         ComboBox_PointsNames.Text = ComboBox_PointsNames.Items(0)
@@ -58,22 +58,22 @@ Public Class formcreatepointsconfig
     End Sub
 
     Private Sub Combobox_tablesnames_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combobox_tablesnames.SelectedIndexChanged
-        Combobox_x.Items.Clear()
-        Combobox_y.Items.Clear()
+        Combobox_Latitude.Items.Clear()
+        Combobox_Longitude.Items.Clear()
         ComboBox_Thematic_1Level.Items.Clear()
         ComboBox_Thematic_2Levels.Items.Clear()
         ComboBox_PointsNames.Items.Clear()
 
         For a = 0 To ImportedFilesDatabase.Tables.Item(Combobox_tablesnames.SelectedIndex).Columns.Count - 1
-            Combobox_x.Items.Add(ImportedFilesDatabase.Tables(Combobox_tablesnames.SelectedIndex).Columns(a).ColumnName)
-            Combobox_y.Items.Add(ImportedFilesDatabase.Tables(Combobox_tablesnames.SelectedIndex).Columns(a).ColumnName)
+            Combobox_Latitude.Items.Add(ImportedFilesDatabase.Tables(Combobox_tablesnames.SelectedIndex).Columns(a).ColumnName)
+            Combobox_Longitude.Items.Add(ImportedFilesDatabase.Tables(Combobox_tablesnames.SelectedIndex).Columns(a).ColumnName)
             ComboBox_Thematic_1Level.Items.Add(ImportedFilesDatabase.Tables(Combobox_tablesnames.SelectedIndex).Columns(a).ColumnName)
             ComboBox_Thematic_2Levels.Items.Add(ImportedFilesDatabase.Tables(Combobox_tablesnames.SelectedIndex).Columns(a).ColumnName)
             ComboBox_PointsNames.Items.Add(ImportedFilesDatabase.Tables(Combobox_tablesnames.SelectedIndex).Columns(a).ColumnName)
         Next
 
-        Combobox_x.Text = Combobox_x.Items(0)
-        Combobox_y.Text = Combobox_y.Items(0)
+        Combobox_Latitude.Text = Combobox_Latitude.Items(0)
+        Combobox_Longitude.Text = Combobox_Longitude.Items(0)
         ComboBox_Thematic_1Level.Text = ComboBox_Thematic_1Level.Items(0)
         ComboBox_Thematic_2Levels.Text = ComboBox_Thematic_2Levels.Items(0)
         ComboBox_PointsNames.Text = ComboBox_PointsNames.Items(0)
@@ -246,9 +246,8 @@ Public Class formcreatepointsconfig
         tempkmlfolder.Name = SourceTable.TableName
         tempkmlfolder.MarkerRelativePath = IconRelativePath
         tempkmlfolder.Content = CreatedKMLFolderString(SourceTable, IconRelativePath)
-        ' Combobox_y sits beside the Longitude label, so it is passed as Camera's Longitude.
         ' Altitude grows with the point count, for example 20 rows give 6000.
-        tempkmlfolder.Camera = Camera(SourceTable.Rows(0)(Combobox_y.SelectedIndex), SourceTable.Rows(0)(Combobox_x.SelectedIndex), 300 * SourceTable.Rows.Count, 0, 0)
+        tempkmlfolder.Camera = Camera(SourceTable.Rows(0)(Combobox_Longitude.SelectedIndex), SourceTable.Rows(0)(Combobox_Latitude.SelectedIndex), 300 * SourceTable.Rows.Count, 0, 0)
         Return tempkmlfolder
     End Function
 
@@ -276,11 +275,9 @@ Public Class formcreatepointsconfig
 
     Private Function PlacemarkMaker(ByVal argdatatable As DataTable, ByVal rindex As Integer, ByVal iconpath As String, ByVal scale As Decimal, ByVal BlendingColor As String) As String
         Dim points As String = ""
-        ' Despite its name, this holds the Combobox_y column, which is labelled Longitude on the
-        ' form. The coordinates tag writes it first, which matches the KML longitude,latitude
-        ' order.
-        Dim Latitude As String = argdatatable.Rows(rindex)(Combobox_y.SelectedIndex)
-        Dim Longitude As String = argdatatable.Rows(rindex)(Combobox_x.SelectedIndex)
+        ' The coordinates tag writes the longitude first, in the KML longitude,latitude order.
+        Dim Longitude As String = argdatatable.Rows(rindex)(Combobox_Longitude.SelectedIndex)
+        Dim Latitude As String = argdatatable.Rows(rindex)(Combobox_Latitude.SelectedIndex)
         Dim tooltip As String = "Point Index: " & rindex.ToString
         Dim description As String = ""
         Dim designedPlacemark As String
@@ -318,7 +315,7 @@ Public Class formcreatepointsconfig
         "</Style>" & vbNewLine &
             "<Point>" & vbNewLine &
             "<altitudeMode>relativeToGround</altitudeMode>" & vbNewLine &
-            "<coordinates>" & Latitude.ToString & "," & Longitude.ToString & ",0</coordinates>" & vbNewLine &
+            "<coordinates>" & Longitude & "," & Latitude & ",0</coordinates>" & vbNewLine &
             "</Point>" & vbNewLine & "</Placemark>"
 
         Return designedPlacemark

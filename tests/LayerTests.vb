@@ -18,8 +18,8 @@ Public Class LayerTests
     Private Shared Function OpenCreateForm(ByVal item As ToolStripMenuItem) As formcreatepointsconfig
         item.PerformClick()
         Dim createForm As formcreatepointsconfig = OpenForm(Of formcreatepointsconfig)()
-        createForm.Combobox_x.Text = "Latitude"
-        createForm.Combobox_y.Text = "Longitude"
+        createForm.Combobox_Latitude.Text = "Latitude"
+        createForm.Combobox_Longitude.Text = "Longitude"
         ' The default icon loads in the background; a user picks another one later.
         While createForm.IconBox1.Image Is createForm.IconBox1.InitialImage
             Pump(20)
