@@ -11,7 +11,7 @@ Module ModuleG
     Public Const StrMyWebsite As String = "http://www.belnetix.example"
     Public Const kmlstrHeader As String = "<kml xmlns=""http://earth.google.com/kml/2.0"">"
     Public Const Strmarkerpath As String = "/NonSignedMarkers/"
-    Public Const BallonStyle As String = "<Style id=""myBalloonStyle""><BalloonStyle><text><![CDATA[<b><font size=""2"" face=""calibri"" color=""#000000"">$[name]</b>$[description]</font><font face=""Consolas"" color=""#bbbbbb"" size=""2""><p align=right>belnetix.example</font>]]></text></BalloonStyle></Style>"
+    Public Const BalloonStyle As String = "<Style id=""myBalloonStyle""><BalloonStyle><text><![CDATA[<b><font size=""2"" face=""calibri"" color=""#000000"">$[name]</b>$[description]</font><font face=""Consolas"" color=""#bbbbbb"" size=""2""><p align=right>belnetix.example</font>]]></text></BalloonStyle></Style>"
     Public Const BKey As String = "££££££££££@ PLQAZOKMWSXIJNCVBHUDEGYFRT7893021456"  ''Base Key
     Public Const RKey As String = "££££££££££@ QWASPLOKJIUHEDYGRFTZXMNCVB9517032648"  ''Random bizarre Key
     Public LicencedUserName As String = ""

@@ -35,16 +35,16 @@ Public Class Select_Markers_Folder
     End Sub
 
     Private Sub btn_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_OK.Click
-        Dim kkkk As Microsoft.Win32.RegistryKey
+        Dim RegKey As Microsoft.Win32.RegistryKey
 
         markersfolderpath = Me.TxtBox_Folder_Name.Text
         If markersfolderpath <> "" And My.Computer.FileSystem.FileExists(markersfolderpath & "default.png") Then
-            kkkk = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
-            kkkk.CreateSubKey("GEMapsInfo\RegMarkersFolderPath").Close()
-            kkkk.Close()
-            kkkk = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\GEMapsInfo\RegMarkersFolderPath", True)
-            kkkk.SetValue("RegMarkersFolderPath", markersfolderpath)
-            kkkk.Close()
+            RegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE", True)
+            RegKey.CreateSubKey("GEMapsInfo\RegMarkersFolderPath").Close()
+            RegKey.Close()
+            RegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\GEMapsInfo\RegMarkersFolderPath", True)
+            RegKey.SetValue("RegMarkersFolderPath", markersfolderpath)
+            RegKey.Close()
             markersfolderpath = markersfolderpath.Substring(0, markersfolderpath.Length - 1)
             markersfolderpath = markersfolderpath.Substring(0, markersfolderpath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
             Me.Close()

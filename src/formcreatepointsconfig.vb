@@ -253,9 +253,9 @@ Public Class formcreatepointsconfig
 
     Private Function CreatedKMLFolderString(ByVal dtable As DataTable, ByVal MarkerRelativePath As String) As String
         Dim returnstring As String = ""
-        Dim absolutePath As String = (MarkerRelativePath).Replace("\", "/")
+        Dim relativeurl As String = (MarkerRelativePath).Replace("\", "/")
         ' Backslashes were replaced above so the relative path can be appended to the URL as-is.
-        Dim pathderver As String = "http://www.markers-host.example/NonSignedMarkers/" & absolutePath
+        Dim iconurl As String = "http://www.markers-host.example/NonSignedMarkers/" & relativeurl
         Dim counter As Integer = 0
         ProgressBar1.Minimum = 0
         ' The maximum is the row count, with one step per placemark, so the bar is full when the
@@ -266,7 +266,7 @@ Public Class formcreatepointsconfig
         For Each row As DataRow In dtable.Rows
             ' The picked colour is written as 8 hex digits in KML's alpha, blue, green, red order.
             ' Pure red gives "ff0000ff", and Color.White gives "ffffffff".
-            returnstring = returnstring + PlacemarkMaker(dtable, counter, pathderver, NumericUpDown1.Value, Color.FromArgb(Color_Label.BackColor.A, Color_Label.BackColor.B, Color_Label.BackColor.G, Color_Label.BackColor.R).ToArgb.ToString("x8"))
+            returnstring = returnstring + PlacemarkMaker(dtable, counter, iconurl, NumericUpDown1.Value, Color.FromArgb(Color_Label.BackColor.A, Color_Label.BackColor.B, Color_Label.BackColor.G, Color_Label.BackColor.R).ToArgb.ToString("x8"))
             counter = counter + 1
             ProgressBar1.Value = ProgressBar1.Value + 1
         Next

@@ -1,7 +1,7 @@
 Option Explicit On
 Public Class formtables
 
-    Private Sub formdtables_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub formtables_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.MdiParent = mainform
         Me.BackColor = Color.WhiteSmoke
         Me.ShowIcon = False

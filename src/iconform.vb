@@ -8,7 +8,7 @@ Public Class iconform
     Dim mypicslist As New List(Of PictureBox)
     Dim StrSelectedIconLocation As String = ""
     Dim MouseOverIcon As New PictureBox
-    Dim EmptyBP As New PictureBox
+    Dim EmptyPicBox As New PictureBox
     Dim IconImageDim As Integer = 90
     Dim NOfIconsPerLine As Integer = 10
     Dim NOfIconsPerColumn As Integer = 6
@@ -113,7 +113,7 @@ Public Class iconform
         Dim myPicBox As PictureBox = sender
         ' Once a tile is picked, Select is enabled and hover and click are ignored until another
         ' folder is selected.
-        If Me.Button_Select.Enabled = False And Not Object.Equals(myPicBox.Image, EmptyBP.Image) Then 'If You are already hovering and selecting and empty tile: do nothing
+        If Me.Button_Select.Enabled = False And Not Object.Equals(myPicBox.Image, EmptyPicBox.Image) Then 'If You are already hovering and selecting and empty tile: do nothing
             myPicBox.BorderStyle = BorderStyle.FixedSingle
             myPicBox.BackColor = Color.Gray
             StrSelectedIconLocation = myPicBox.ImageLocation
@@ -123,7 +123,7 @@ Public Class iconform
 
     Private Sub MyPic_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim myPicBox As PictureBox = sender
-        If Me.Button_Select.Enabled = False And Not Object.Equals(myPicBox.Image, EmptyBP.Image) Then 'If You are already hovering and selecting and empty tile: do nothing
+        If Me.Button_Select.Enabled = False And Not Object.Equals(myPicBox.Image, EmptyPicBox.Image) Then 'If You are already hovering and selecting and empty tile: do nothing
             ' A border change recreates the tile's window; Mono then raises Leave and Enter again
             ' while the mouse stays on it, which must not flip the border back.
             If MouseOverIcon IsNot myPicBox Then MouseOverIcon.BorderStyle = BorderStyle.None
@@ -136,17 +136,17 @@ Public Class iconform
 
     Private Sub MyPic_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim myPicBox As PictureBox = sender
-        If Me.Button_Select.Enabled = False And Not Object.Equals(myPicBox.Image, EmptyBP.Image) And Not myPicBox.ClientRectangle.Contains(myPicBox.PointToClient(Cursor.Position)) Then
+        If Me.Button_Select.Enabled = False And Not Object.Equals(myPicBox.Image, EmptyPicBox.Image) And Not myPicBox.ClientRectangle.Contains(myPicBox.PointToClient(Cursor.Position)) Then
             myPicBox.BorderStyle = BorderStyle.None
         End If
     End Sub
 
-    Private Sub Button_Select_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Select.Click
+    Private Sub Button_Select_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Select.Click
         formcreatepointsconfig.IconBox1.ImageLocation = StrSelectedIconLocation
         Me.Close()
     End Sub
 
-    Private Sub Button_Cancel_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Cancel.Click
+    Private Sub Button_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Cancel.Click
         Me.Close()
     End Sub
 
@@ -221,7 +221,7 @@ Public Class iconform
                                           (IconImageDim * (PicIndex - (PicIndex Mod NOfIconsPerLine)) / NOfIconsPerLine))
                     .Size = New Size(IconImageDim, IconImageDim)
                     .SizeMode = PictureBoxSizeMode.CenterImage
-                    .ErrorImage = EmptyBP.Image
+                    .ErrorImage = EmptyPicBox.Image
                 End With
 
                 'build label

@@ -10,7 +10,7 @@ Public Class mapform
     ''' Set by a double-click and cleared by the next leaf check, so only that one check prepends
     ''' the folder's camera and moves the view.
     ''' </summary>
-    Private boolDoubleClecked As Boolean = False
+    Private boolDoubleClicked As Boolean = False
 
 
     Public Sub mapform_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -93,10 +93,10 @@ Public Class mapform
         For Each mykmlfolder In KMLsFoldersList
             If mykmlfolder.NumberOfChildren = 0 Then
                 'No Children
-                myTreeViewImageList.Images.Add(Image.FromFile(MarkersFolderPath & mykmlfolder.MarkerRelativePath))
+                myTreeViewImageList.Images.Add(Image.FromFile(markersfolderpath & mykmlfolder.MarkerRelativePath))
             Else
                 'Has children add accordingly
-                myTreeViewImageList.Images.Add(Image.FromFile(MarkersFolderPath & ("Markers\folder.png").Replace("\", IO.Path.DirectorySeparatorChar)))
+                myTreeViewImageList.Images.Add(Image.FromFile(markersfolderpath & ("Markers\folder.png").Replace("\", IO.Path.DirectorySeparatorChar)))
             End If
         Next mykmlfolder
         myTreeView.ImageList = myTreeViewImageList
@@ -249,19 +249,19 @@ Public Class mapform
         sfd.Filter = "html File (*.html)| *.html"
         sfd.FileName = TheSelectedNode.Text & DateTime.Now.ToString("yy.MM.dd.HHmmss") & ".html"
         res = sfd.ShowDialog()
-        Dim strResult As String
-        Dim sresult As String()
+        Dim KMLScript As String
+        Dim KMLLines As String()
         If res = Windows.Forms.DialogResult.OK Then
             Try
                 mystr = sfd.FileName
                 sw = New System.IO.StreamWriter(sfd.FileName)
                 'Creating the KML structure
-                strResult = ""
+                KMLScript = ""
                 ' The folder's Camera is placed ahead of the content so that the page's
                 ' getAbstractView call below finds a view to fly to.
                 Hidden_RichTextBox1.Text = "<kml xmlns=" & Chr(34) & "http://earth.google.com/kml/2.0" & Chr(34) & ">" & vbNewLine & "<Folder>" & vbNewLine & "<Style id=" & Chr(34) & "myBalloonStyle" & Chr(34) & "><BalloonStyle><text><![CDATA[<b><font size=" & Chr(34) & "2" & Chr(34) & " face=" & Chr(34) & "calibri" & Chr(34) & " color=" & Chr(34) & "#000000" & Chr(34) & ">$[name]</b>$[description]</font><font face=" & Chr(34) & "Consolas" & Chr(34) & " color=" & Chr(34) & "#bbbbbb" & Chr(34) & " size=" & Chr(34) & "2" & Chr(34) & "><p align=right>belnetix.example</font>]]></text></BalloonStyle></Style>" & vbNewLine & KMLsFoldersList(NodeIndexInKMLsFolderList(TheSelectedNode)).Camera & KMLBuilder(TheSelectedNode) & "</Folder>" & vbNewLine & "</kml>"
                 'Spliting the lines on the temp rich textbox
-                sresult = Hidden_RichTextBox1.Lines
+                KMLLines = Hidden_RichTextBox1.Lines
                 Hidden_RichTextBox1.Text = ""
                 Me.Cursor = Cursors.WaitCursor
                 Dim i As Integer
@@ -269,17 +269,17 @@ Public Class mapform
                 ProgressBar1.Minimum = 0
                 ' The maximum is the upper bound, so the last value i reaches equals the maximum
                 ' and the bar ends full.
-                ProgressBar1.Maximum = sresult.GetUpperBound(0)
+                ProgressBar1.Maximum = KMLLines.GetUpperBound(0)
 
-                For i = 0 To sresult.GetUpperBound(0)
+                For i = 0 To KMLLines.GetUpperBound(0)
                     ' Each line becomes 'line' + so that the pieces form one string expression
                     ' passed to ge.parseKml. Backslashes and quotes are escaped for the script.
-                    strResult = strResult & "'" & sresult(i).Replace("\", "\\").Replace("'", "\'") & "' + " & vbNewLine
+                    KMLScript = KMLScript & "'" & KMLLines(i).Replace("\", "\\").Replace("'", "\'") & "' + " & vbNewLine
                     ProgressBar1.Value = i
                 Next
                 ' Cuts the text at the last "+", which drops the trailing concatenation operator
                 ' and the newline after it.
-                strResult = strResult.Substring(0, strResult.LastIndexOf("+"))
+                KMLScript = KMLScript.Substring(0, KMLScript.LastIndexOf("+"))
                 Me.Cursor = Cursors.Default
 
                 'Writing the html file with the kml embeded in it
@@ -310,7 +310,7 @@ Public Class mapform
                 sw.Write("" & vbNewLine)
                 sw.Write("// Add KML " & vbNewLine)
                 sw.Write(" var myKML = ge.parseKml(" & vbNewLine)
-                sw.Write(strResult)
+                sw.Write(KMLScript)
                 sw.Write(");" & vbNewLine)
                 sw.Write("ge.getFeatures().appendChild(myKML);" & vbNewLine)
                 sw.Write("if (myKML.getAbstractView())" & vbNewLine)
@@ -372,13 +372,13 @@ Public Class mapform
         If e.Node.GetNodeCount(True) = 0 Then
             'We check if it has been double clicked to initiate a camera move for that particular element
             If e.Node.Checked Then
-                If boolDoubleClecked = True Then
+                If boolDoubleClicked = True Then
                     Dim mychildfolder As New KMLFolder
                     mychildfolder = KMLsFoldersList.Item(intListIndex)
                     ' A camera is prepended only on the check that follows a double-click, so a
                     ' plain check never moves the view.
                     KMLSubContent = mychildfolder.Camera
-                    boolDoubleClecked = False
+                    boolDoubleClicked = False
                 End If
                 'Prepare content
                 KMLContent = "<kml xmlns=" & Chr(34) & "http://earth.google.com/kml/2.0" & Chr(34) & ">" & vbNewLine & "<Folder>" & vbNewLine & "<Style id=" & Chr(34) & "myBalloonStyle" & Chr(34) & "><BalloonStyle><text><![CDATA[<b><font size=" & Chr(34) & "2" & Chr(34) & " face=" & Chr(34) & "calibri" & Chr(34) & " color=" & Chr(34) & "#000000" & Chr(34) & ">$[name]</b>$[description]</font><font face=" & Chr(34) & "Consolas" & Chr(34) & " color=" & Chr(34) & "#bbbbbb" & Chr(34) & " size=" & Chr(34) & "2" & Chr(34) & "><p align=right>belnetix.example</font>]]></text></BalloonStyle></Style>" & vbNewLine & KMLSubContent & KMLsFoldersList(intListIndex).Content & "</Folder>" & vbNewLine & "</kml>"
@@ -406,7 +406,7 @@ Public Class mapform
         End If
         'Start processing the nodes
         If myTreeView.SelectedNode.Checked = False Then
-            boolDoubleClecked = True
+            boolDoubleClicked = True
             myTreeView.SelectedNode.Checked = True
         End If
     End Sub
@@ -579,18 +579,18 @@ Public Class mapform
 
     Private Sub CheckAllChildNodes(ByVal treeNode As TreeNode, ByVal nodeChecked As Boolean)
 
-        Dim nodeChecked2 As TreeNode
-        For Each nodeChecked2 In treeNode.Nodes
+        Dim childNode As TreeNode
+        For Each childNode In treeNode.Nodes
             ' When checking, only unchecked children are set. When unchecking, every child is set
             ' to unchecked.
-            If (nodeChecked = True And nodeChecked2.Checked = False) Then
-                nodeChecked2.Checked = True
+            If (nodeChecked = True And childNode.Checked = False) Then
+                childNode.Checked = True
             ElseIf (nodeChecked = False) Then
-                nodeChecked2.Checked = False
+                childNode.Checked = False
             End If
-            If nodeChecked2.Nodes.Count > 0 Then
-                ' If the current node has child nodes, call the CheckAllChildsNodes method recursively.
-                Me.CheckAllChildNodes(nodeChecked2, nodeChecked)
+            If childNode.Nodes.Count > 0 Then
+                ' If the current node has child nodes, call the CheckAllChildNodes method recursively.
+                Me.CheckAllChildNodes(childNode, nodeChecked)
             End If
         Next
     End Sub

@@ -183,7 +183,7 @@ Public Class LayerTests
         Dim opening As String = " var myKML = ge.parseKml(" & vbNewLine
         Dim embedded As String = html.Substring(html.IndexOf(opening) + opening.Length)
         embedded = embedded.Substring(0, embedded.IndexOf(");"))
-        Dim kmlLines As String() = ("<kml xmlns=""http://earth.google.com/kml/2.0"">" & vbNewLine & "<Folder>" & vbNewLine & BallonStyle & vbNewLine & KMLsFoldersList(0).Camera & "<name>sites</name>" & KMLsFoldersList(0).Content & "</Folder>" & vbNewLine & "</kml>").Split({vbNewLine}, StringSplitOptions.None)
+        Dim kmlLines As String() = ("<kml xmlns=""http://earth.google.com/kml/2.0"">" & vbNewLine & "<Folder>" & vbNewLine & BalloonStyle & vbNewLine & KMLsFoldersList(0).Camera & "<name>sites</name>" & KMLsFoldersList(0).Content & "</Folder>" & vbNewLine & "</kml>").Split({vbNewLine}, StringSplitOptions.None)
         Dim htmlLines As String() = embedded.Split({vbNewLine}, StringSplitOptions.None)
         Assert.Equal(kmlLines.Length, htmlLines.Length)
         For i As Integer = 0 To kmlLines.Length - 1
