@@ -40,7 +40,7 @@ Public Class formcreatepointsconfig
         End With
 
         For a = 0 To ImportedFilesDatabase.Tables.Count - 1
-            Combobox_tablesnames.Items.Add(ImportedFilesDatabase.Tables(a).TableName.ToString)
+            Combobox_tablesnames.Items.Add(ImportedFilesDatabase.Tables(a).TableName)
         Next
 
         ' Setting Text to an item selects it, which raises SelectedIndexChanged and fills the
@@ -95,16 +95,15 @@ Public Class formcreatepointsconfig
             ' This strips the markersfolderpath prefix to leave a path relative to it. For
             ' example, "C:\M\Markers\default.png" with a base of "C:\M" gives
             ' "\Markers\default.png".
-            Dim pointskmlfolder As KMLFolder = BuildKMLFolder(ImportedFilesDatabase.Tables(Combobox_tablesnames.Text), IconBox1.ImageLocation.ToString.Substring(markersfolderpath.Length))
+            Dim pointskmlfolder As KMLFolder = BuildKMLFolder(ImportedFilesDatabase.Tables(Combobox_tablesnames.Text), IconBox1.ImageLocation.Substring(markersfolderpath.Length))
             pointskmlfolder.NumberOfChildren = 0
             KMLsFoldersList.Add(pointskmlfolder)
             System.Threading.Thread.Sleep(1000)
             Close()
         ElseIf Btn_CreateKMLs.Text = "Create 1 Level Thematic Map" Then
-            Dim markersinfolder As New System.IO.DirectoryInfo(IconBox1.ImageLocation.ToString.Substring(0, IconBox1.ImageLocation.ToString.LastIndexOf(IO.Path.DirectorySeparatorChar)))
+            Dim markersinfolder As New System.IO.DirectoryInfo(IconBox1.ImageLocation.Substring(0, IconBox1.ImageLocation.LastIndexOf(IO.Path.DirectorySeparatorChar)))
             Dim foldericons As System.IO.FileInfo() = markersinfolder.GetFiles("*.png")
             Dim iconspath As String = markersinfolder.ToString.Replace("\", "/")
-            Dim ServerURLiconspath As String = ""
             Dim argdataview As DataView = ImportedFilesDatabase.Tables(Combobox_tablesnames.Text).Copy.DefaultView
             Dim mainkmlfolder As KMLFolder
             Dim listindex1 As Integer
@@ -165,10 +164,9 @@ Public Class formcreatepointsconfig
             System.Threading.Thread.Sleep(1000)
             Close()
         ElseIf Btn_CreateKMLs.Text = "Create 2 Levels Thematic Map" Then
-            Dim markersinfolder As New System.IO.DirectoryInfo(IconBox1.ImageLocation.ToString.Substring(0, IconBox1.ImageLocation.ToString.LastIndexOf(IO.Path.DirectorySeparatorChar)))
+            Dim markersinfolder As New System.IO.DirectoryInfo(IconBox1.ImageLocation.Substring(0, IconBox1.ImageLocation.LastIndexOf(IO.Path.DirectorySeparatorChar)))
             Dim foldericons As System.IO.FileInfo() = markersinfolder.GetFiles("*.png")
             Dim iconspath As String = markersinfolder.ToString.Replace("\", "/")
-            Dim ServerURLiconspath As String = ""
             Dim argdataview As DataView = ImportedFilesDatabase.Tables(Combobox_tablesnames.Text).Copy.DefaultView
             Dim mainkmlfolder As KMLFolder
             Dim levelkmlfolder As KMLFolder
@@ -253,7 +251,7 @@ Public Class formcreatepointsconfig
 
     Private Function CreatedKMLFolderString(ByVal dtable As DataTable, ByVal MarkerRelativePath As String) As String
         Dim returnstring As String = ""
-        Dim relativeurl As String = (MarkerRelativePath).Replace("\", "/")
+        Dim relativeurl As String = MarkerRelativePath.Replace("\", "/")
         ' Backslashes were replaced above so the relative path can be appended to the URL as-is.
         Dim iconurl As String = "http://www.markers-host.example/NonSignedMarkers/" & relativeurl
         Dim counter As Integer = 0
@@ -274,13 +272,11 @@ Public Class formcreatepointsconfig
     End Function
 
     Private Function PlacemarkMaker(ByVal argdatatable As DataTable, ByVal rindex As Integer, ByVal iconpath As String, ByVal scale As Decimal, ByVal BlendingColor As String) As String
-        Dim points As String = ""
         ' The coordinates tag writes the longitude first, in the KML longitude,latitude order.
         Dim Longitude As String = argdatatable.Rows(rindex)(Combobox_Longitude.SelectedIndex)
         Dim Latitude As String = argdatatable.Rows(rindex)(Combobox_Latitude.SelectedIndex)
         Dim tooltip As String = "Point Index: " & rindex.ToString
         Dim description As String = ""
-        Dim designedPlacemark As String
         Dim titlerow As String = ""
         Dim tablerow As String = ""
         ' And does not short-circuit, so the name column's value is read even when CheckBox1 is
@@ -297,7 +293,7 @@ Public Class formcreatepointsconfig
         description = "<![CDATA[" & "<table border=" & """1""" & " cellspacing=" & """0""" & " cellpadding=" & """1""" & " style=" & """color:#000000; font-family:calibri;""" & " >" & "<tr bgcolor=" & """#FFFFBB""" & " valign=" & """Center""" & " align=" & """Center""" & ">" & titlerow & "</tr><tr valign=" & """Center""" & " align=" & """Center""" & ">" & tablerow & "</tr>" & "</table>]]>"
         ' A LabelStyle scale of 0 hides the name on the map, while the name is still shown in the
         ' point's balloon and list entry.
-        designedPlacemark = "<Placemark>" & vbNewLine &
+        Return "<Placemark>" & vbNewLine &
             "<Snippet></Snippet>" & vbNewLine &
             "<description>" & description & "</description>" & vbNewLine &
             "<styleUrl>#myBalloonStyle</styleUrl>" & vbNewLine &
@@ -317,16 +313,13 @@ Public Class formcreatepointsconfig
             "<altitudeMode>relativeToGround</altitudeMode>" & vbNewLine &
             "<coordinates>" & Longitude & "," & Latitude & ",0</coordinates>" & vbNewLine &
             "</Point>" & vbNewLine & "</Placemark>"
-
-        Return designedPlacemark
     End Function
 
     ''' <summary>
     ''' The parameters are untyped, so each value is concatenated in its default string form.
     ''' </summary>
     Private Function Camera(ByVal Longitude, ByVal Latitude, ByVal Altitude, ByVal Heading, ByVal Tilt) As String
-        Dim camerastring As String = "<Camera>" & vbNewLine & "<longitude>" & Longitude & "</longitude>" & vbNewLine & "<latitude>" & Latitude & "</latitude>" & vbNewLine & "<altitude>" & Altitude & "</altitude>" & vbNewLine & "<heading>" & Heading & "</heading>" & vbNewLine & "<tilt>" & Tilt & "</tilt>" & vbNewLine & "</Camera>"
-        Return camerastring
+        Return "<Camera>" & vbNewLine & "<longitude>" & Longitude & "</longitude>" & vbNewLine & "<latitude>" & Latitude & "</latitude>" & vbNewLine & "<altitude>" & Altitude & "</altitude>" & vbNewLine & "<heading>" & Heading & "</heading>" & vbNewLine & "<tilt>" & Tilt & "</tilt>" & vbNewLine & "</Camera>"
     End Function
 
     Private Sub IconBox1_Click(sender As Object, e As EventArgs) Handles IconBox1.Click

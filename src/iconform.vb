@@ -189,7 +189,7 @@ Public Class iconform
         Dim fi As FileInfo
 
         '-displaying 300 pics in the panel
-        Dim PicIndex As String = 0
+        Dim PicIndex As Integer = 0
 
         ' The old tiles and labels are disposed, with the icons and fonts they loaded, before they
         ' are cleared.

@@ -6,7 +6,7 @@ Public Class mainform
     Private Sub mainform_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         ' The path stays empty when the registry keys are missing.
-        GEMapsInfo.markersfolderpath = ""
+        markersfolderpath = ""
         Dim ReadKey As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE")
 
         If ReadKey.GetSubKeyNames.Contains("GEMapsInfo", StringComparer.OrdinalIgnoreCase) Then
@@ -15,13 +15,13 @@ Public Class mainform
             If ReadKey.GetSubKeyNames.Contains("RegMarkersFolderPath", StringComparer.OrdinalIgnoreCase) Then
                 ReadKey.Close()
                 ReadKey = Registry.CurrentUser.OpenSubKey("Software\GEMapsInfo\RegMarkersFolderPath", True)
-                GEMapsInfo.markersfolderpath = CType(ReadKey.GetValue("RegMarkersFolderPath"), String)
-                If GEMapsInfo.markersfolderpath <> "" Then
+                markersfolderpath = CType(ReadKey.GetValue("RegMarkersFolderPath"), String)
+                If markersfolderpath <> "" Then
                     ' The stored value has a trailing character that is dropped before cutting
                     ' back to the last path separator, which stays in the path. For example,
                     ' "C:\Maps\Markers\" becomes "C:\Maps\Markers" and then "C:\Maps\".
-                    GEMapsInfo.markersfolderpath = GEMapsInfo.markersfolderpath.Substring(0, GEMapsInfo.markersfolderpath.Length - 1)
-                    GEMapsInfo.markersfolderpath = GEMapsInfo.markersfolderpath.Substring(0, GEMapsInfo.markersfolderpath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
+                    markersfolderpath = markersfolderpath.Substring(0, markersfolderpath.Length - 1)
+                    markersfolderpath = markersfolderpath.Substring(0, markersfolderpath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                 End If
             End If
         End If

@@ -191,8 +191,7 @@ Public Class mapform
                 ' subtracting it gives the parent's index. Earlier siblings are untouched, so the
                 ' offset is still valid after the children are removed.
                 nix = ix - MyNumberInMySiblingFamily(TheSelectedNode)
-                Dim updateParent As New KMLFolder
-                updateParent = KMLsFoldersList.Item(nix)
+                Dim updateParent As KMLFolder = KMLsFoldersList.Item(nix)
                 updateParent.NumberOfChildren = KMLsFoldersList.Item(nix).NumberOfChildren - 1
                 'Update Number Of Children for Parent
                 KMLsFoldersList.Insert(nix, updateParent)
@@ -214,7 +213,6 @@ Public Class mapform
     Public Sub Export(ByVal sender As Object, ByVal e As EventArgs)
         Dim sfd As SaveFileDialog
         Dim res As DialogResult
-        Dim mystr As String
         Dim sw As System.IO.StreamWriter = Nothing
         sfd = New SaveFileDialog()
         sfd.AddExtension = True
@@ -225,7 +223,6 @@ Public Class mapform
         res = sfd.ShowDialog()
         If res = Windows.Forms.DialogResult.OK Then
             Try
-                mystr = sfd.FileName
                 sw = New System.IO.StreamWriter(sfd.FileName)
                 Me.Cursor = Cursors.WaitCursor
                 ' Unlike the html export, no camera is written here, so the file has no starting
@@ -242,7 +239,6 @@ Public Class mapform
     Public Sub Exporthtml(ByVal sender As Object, ByVal e As EventArgs)
         Dim sfd As SaveFileDialog
         Dim res As DialogResult
-        Dim mystr As String
         Dim sw As System.IO.StreamWriter = Nothing
         sfd = New SaveFileDialog()
         sfd.AddExtension = True
@@ -253,7 +249,6 @@ Public Class mapform
         Dim KMLLines As String()
         If res = Windows.Forms.DialogResult.OK Then
             Try
-                mystr = sfd.FileName
                 sw = New System.IO.StreamWriter(sfd.FileName)
                 'Creating the KML structure
                 KMLScript = ""
@@ -340,7 +335,6 @@ Public Class mapform
         Dim KMLContent As String
         Dim intListIndex As Integer
         KMLContent = ""
-        intListIndex = 0
         intListIndex = NodeIndexInKMLsFolderList(tn)
         If tn.GetNodeCount(True) = 0 Then ' can't use checked
             KMLContent = "<name>" & System.Security.SecurityElement.Escape(tn.Text) & "</name>" & KMLsFoldersList.Item(intListIndex).Content
@@ -363,7 +357,6 @@ Public Class mapform
         Dim intListIndex As Integer
         KMLSubContent = ""
         KMLContent = ""
-        intListIndex = 0
         ' The list index is also the id given to the page. Removal by the same id only reaches the
         ' KML added under that id.
         intListIndex = NodeIndexInKMLsFolderList(e.Node)
@@ -373,11 +366,9 @@ Public Class mapform
             'We check if it has been double clicked to initiate a camera move for that particular element
             If e.Node.Checked Then
                 If boolDoubleClicked = True Then
-                    Dim mychildfolder As New KMLFolder
-                    mychildfolder = KMLsFoldersList.Item(intListIndex)
                     ' A camera is prepended only on the check that follows a double-click, so a
                     ' plain check never moves the view.
-                    KMLSubContent = mychildfolder.Camera
+                    KMLSubContent = KMLsFoldersList.Item(intListIndex).Camera
                     boolDoubleClicked = False
                 End If
                 'Prepare content
