@@ -91,7 +91,7 @@ Public Class formcreatepointsconfig
 
     Private Sub Btn_CreateKMLs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_CreateKMLs.Click
         ' The button caption chooses the mode, so it must match one of these strings exactly.
-        If Btn_CreateKMLs.Text = "Create Points" Then
+        If Btn_CreateKMLs.Text = StrCreatePoints Then
             ' This strips the markersfolderpath prefix to leave a path relative to it. For
             ' example, "C:\M\Markers\default.png" with a base of "C:\M" gives
             ' "\Markers\default.png".
@@ -100,7 +100,7 @@ Public Class formcreatepointsconfig
             KMLsFoldersList.Add(pointskmlfolder)
             System.Threading.Thread.Sleep(1000)
             Close()
-        ElseIf Btn_CreateKMLs.Text = "Create 1 Level Thematic Map" Then
+        ElseIf Btn_CreateKMLs.Text = StrCreate1LevelThematicMap Then
             Dim markersinfolder As New System.IO.DirectoryInfo(IconBox1.ImageLocation.Substring(0, IconBox1.ImageLocation.LastIndexOf(IO.Path.DirectorySeparatorChar)))
             Dim foldericons As System.IO.FileInfo() = markersinfolder.GetFiles("*.png")
             Dim iconspath As String = markersinfolder.ToString.Replace("\", "/")
@@ -163,7 +163,7 @@ Public Class formcreatepointsconfig
             KMLsFoldersList.RemoveAt(listindex1 + 1)
             System.Threading.Thread.Sleep(1000)
             Close()
-        ElseIf Btn_CreateKMLs.Text = "Create 2 Levels Thematic Map" Then
+        ElseIf Btn_CreateKMLs.Text = StrCreate2LevelsThematicMap Then
             Dim markersinfolder As New System.IO.DirectoryInfo(IconBox1.ImageLocation.Substring(0, IconBox1.ImageLocation.LastIndexOf(IO.Path.DirectorySeparatorChar)))
             Dim foldericons As System.IO.FileInfo() = markersinfolder.GetFiles("*.png")
             Dim iconspath As String = markersinfolder.ToString.Replace("\", "/")

@@ -35,8 +35,7 @@ Public Class formtables
         End With
 
         For Each col In Me.DataGridView1.Columns
-            ' False converts to 0, which is DataGridViewColumnSortMode.NotSortable.
-            col.SortMode = False
+            col.SortMode = DataGridViewColumnSortMode.NotSortable
         Next
 
     End Sub

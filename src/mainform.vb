@@ -55,7 +55,7 @@ Public Class mainform
             Me.Text = "GEMapsInfo v1.0"
         Else
             Pro = False
-            Me.Text = "GEMapsInfo v1.0 - Trial (" & 3.ToString & " Lines imported) - For full licence go to [Support and Licence -> Licence ...] (Only 2.49 USD)"
+            Me.Text = "GEMapsInfo v1.0 - Trial (" & MaxLinesImported.ToString & " Lines imported) - For full licence go to [Support and Licence -> Licence ...] (Only 2.49 USD)"
         End If
     End Sub
 
@@ -202,7 +202,7 @@ Public Class mainform
         formcreatepointsconfig.ComboBox_Thematic_2Levels.Hide()
         formcreatepointsconfig.Label_Thematic1.Hide()
         formcreatepointsconfig.Label_Thematic2.Hide()
-        formcreatepointsconfig.Btn_CreateKMLs.Text = "Create Points"
+        formcreatepointsconfig.Btn_CreateKMLs.Text = StrCreatePoints
     End Sub
 
     Private Sub CreateThematicMap1LevelToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CreateThematicMap1LevelToolStripMenuItem.Click
@@ -211,7 +211,7 @@ Public Class mainform
         formcreatepointsconfig.ComboBox_Thematic_2Levels.Hide()
         formcreatepointsconfig.Label_Thematic1.Show()
         formcreatepointsconfig.Label_Thematic2.Hide()
-        formcreatepointsconfig.Btn_CreateKMLs.Text = "Create 1 Level Thematic Map"
+        formcreatepointsconfig.Btn_CreateKMLs.Text = StrCreate1LevelThematicMap
     End Sub
 
     Private Sub CreateThematicMap2LevelToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CreateThematicMap2LevelToolStripMenuItem.Click
@@ -220,7 +220,7 @@ Public Class mainform
         formcreatepointsconfig.ComboBox_Thematic_2Levels.Show()
         formcreatepointsconfig.Label_Thematic1.Show()
         formcreatepointsconfig.Label_Thematic2.Show()
-        formcreatepointsconfig.Btn_CreateKMLs.Text = "Create 2 Levels Thematic Map"
+        formcreatepointsconfig.Btn_CreateKMLs.Text = StrCreate2LevelsThematicMap
     End Sub
 
 

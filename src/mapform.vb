@@ -227,7 +227,7 @@ Public Class mapform
                 Me.Cursor = Cursors.WaitCursor
                 ' Unlike the html export, no camera is written here, so the file has no starting
                 ' view.
-                sw.Write("<kml xmlns=" & Chr(34) & "http://earth.google.com/kml/2.0" & Chr(34) & ">" & vbNewLine & "<Folder>" & vbNewLine & "<Style id=" & Chr(34) & "myBalloonStyle" & Chr(34) & "><BalloonStyle><text><![CDATA[<b><font size=" & Chr(34) & "2" & Chr(34) & " face=" & Chr(34) & "calibri" & Chr(34) & " color=" & Chr(34) & "#000000" & Chr(34) & ">$[name]</b>$[description]</font><font face=" & Chr(34) & "Consolas" & Chr(34) & " color=" & Chr(34) & "#bbbbbb" & Chr(34) & " size=" & Chr(34) & "2" & Chr(34) & "><p align=right>belnetix.example</font>]]></text></BalloonStyle></Style>" & vbNewLine & KMLBuilder(TheSelectedNode) & "</Folder>" & vbNewLine & "</kml>")
+                sw.Write(kmlstrHeader & vbNewLine & "<Folder>" & vbNewLine & BalloonStyle & vbNewLine & KMLBuilder(TheSelectedNode) & "</Folder>" & vbNewLine & "</kml>")
                 sw.Close()
                 Me.Cursor = Cursors.Default
             Catch ex As Exception
@@ -254,7 +254,7 @@ Public Class mapform
                 KMLScript = ""
                 ' The folder's Camera is placed ahead of the content so that the page's
                 ' getAbstractView call below finds a view to fly to.
-                Hidden_RichTextBox1.Text = "<kml xmlns=" & Chr(34) & "http://earth.google.com/kml/2.0" & Chr(34) & ">" & vbNewLine & "<Folder>" & vbNewLine & "<Style id=" & Chr(34) & "myBalloonStyle" & Chr(34) & "><BalloonStyle><text><![CDATA[<b><font size=" & Chr(34) & "2" & Chr(34) & " face=" & Chr(34) & "calibri" & Chr(34) & " color=" & Chr(34) & "#000000" & Chr(34) & ">$[name]</b>$[description]</font><font face=" & Chr(34) & "Consolas" & Chr(34) & " color=" & Chr(34) & "#bbbbbb" & Chr(34) & " size=" & Chr(34) & "2" & Chr(34) & "><p align=right>belnetix.example</font>]]></text></BalloonStyle></Style>" & vbNewLine & KMLsFoldersList(NodeIndexInKMLsFolderList(TheSelectedNode)).Camera & KMLBuilder(TheSelectedNode) & "</Folder>" & vbNewLine & "</kml>"
+                Hidden_RichTextBox1.Text = kmlstrHeader & vbNewLine & "<Folder>" & vbNewLine & BalloonStyle & vbNewLine & KMLsFoldersList(NodeIndexInKMLsFolderList(TheSelectedNode)).Camera & KMLBuilder(TheSelectedNode) & "</Folder>" & vbNewLine & "</kml>"
                 'Spliting the lines on the temp rich textbox
                 KMLLines = Hidden_RichTextBox1.Lines
                 Hidden_RichTextBox1.Text = ""
@@ -372,7 +372,7 @@ Public Class mapform
                     boolDoubleClicked = False
                 End If
                 'Prepare content
-                KMLContent = "<kml xmlns=" & Chr(34) & "http://earth.google.com/kml/2.0" & Chr(34) & ">" & vbNewLine & "<Folder>" & vbNewLine & "<Style id=" & Chr(34) & "myBalloonStyle" & Chr(34) & "><BalloonStyle><text><![CDATA[<b><font size=" & Chr(34) & "2" & Chr(34) & " face=" & Chr(34) & "calibri" & Chr(34) & " color=" & Chr(34) & "#000000" & Chr(34) & ">$[name]</b>$[description]</font><font face=" & Chr(34) & "Consolas" & Chr(34) & " color=" & Chr(34) & "#bbbbbb" & Chr(34) & " size=" & Chr(34) & "2" & Chr(34) & "><p align=right>belnetix.example</font>]]></text></BalloonStyle></Style>" & vbNewLine & KMLSubContent & KMLsFoldersList(intListIndex).Content & "</Folder>" & vbNewLine & "</kml>"
+                KMLContent = kmlstrHeader & vbNewLine & "<Folder>" & vbNewLine & BalloonStyle & vbNewLine & KMLSubContent & KMLsFoldersList(intListIndex).Content & "</Folder>" & vbNewLine & "</kml>"
                 'Update Content on the map that already existing in the Google Earth site
                 WebBrowser1.Document.InvokeScript("ParseKML", New Object() {KMLContent, intListIndex})
             Else ' uncheck
